@@ -1,6 +1,5 @@
 Imports System.IO
 Imports Microsoft.VisualBasic.FileIO
-Imports System.IO.File
 Imports System.Xml
 
 Imports FikaAmazonAPI
@@ -210,7 +209,7 @@ breaker:
         mnt = "10"
         str = GetSettings.GetMarketplaces
         cmMarketplaceID.Items.AddRange(str)
-        cmMarketplaceID.SelectedItem = cmMarketplaceID.SelectedItem
+        cmMarketplaceID.SelectedItem = txtMarketplaceID.Text
         Me.cmMarketplaceID.Text = cmMarketplaceID.SelectedItem
         lblNextFiring.Text = tmrMinutes.ToString
 
