@@ -18,4 +18,118 @@ Public Class DashboardTests
         Dim shown = Answering(Sub() ShowDashboard().Dispose(), "OK")
         Assert.Equal({"Invalid XML format."}, shown)
     End Sub
+
+    <Fact>
+    Sub SaveCredentialsWritesDataXmlOnYesOnly()
+        CleanFolder()
+        Using form = ShowDashboard()
+            form.TabControl1.SelectedTab = form.TabPage2
+            form.TxtSellerID.Text = "S2"
+            form.TxtAWS_Access.Text = "A2"
+            Assert.Equal({"Save Changes?", "Saved"}, Answering(AddressOf form.Button4.PerformClick, "Yes", "OK"))
+            Assert.Equal({"S2", "A2", "US"}, {GetSettings.SellerID, GetSettings.AWS_Access, form.cmMarketplaceID.Text})
+            Assert.Same(FikaAmazonAPI.Utils.MarketPlace.US, GetSettings.MarketplaceID)
+            Assert.Equal("USD", GetSettings.MarketplaceID.CurrencyCode)
+
+            form.TabControl1.SelectedTab = form.TabPage2
+            form.cmMarketplaceID.SelectedItem = "Germany"
+            Assert.Equal("Germany", form.txtMarketplaceID.Text)
+            form.TxtSellerID.Text = "S3"
+            Dim saved = File.ReadAllText(AppFolder & "data.xml")
+            Assert.Equal({"Save Changes?", "Not Saved"}, Answering(AddressOf form.Button4.PerformClick, "No", "OK"))
+            Assert.Equal(saved, File.ReadAllText(AppFolder & "data.xml"))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub SaveSettingsKeepsTheStatusForTheNextStart()
+        CleanFolder()
+        Using form = ShowDashboard()
+            form.TabControl1.SelectedTab = form.TabPage3
+            form.RadioButton4.Checked = True
+            form.Button5.PerformClick()
+        End Using
+        Assert.Equal("2", File.ReadAllText(AppFolder & "OrderType.txt").Trim())
+        Using form = ShowDashboard()
+            Assert.True(form.RadioButton4.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub GetSettingsReadsMissingElementsAsEmptyAndRejectsUnknownMarketplaces()
+        CleanFolder("<Data><SellerID>S1</SellerID><MarketplaceID>Atlantis</MarketplaceID></Data>")
+        Assert.Equal("", GetSettings.RoleARN)
+        Assert.ThrowsAny(Of Exception)(Function() GetSettings.MarketplaceID)
+    End Sub
+
+    ''' <summary>
+    ''' Two Unshipped orders of the last 3 days (one with two items, one with no shipping address
+    ''' and no total), a Shipped one, and an Unshipped one from 5 days ago.
+    ''' </summary>
+    Const OrdersJson = "[
+ {'AmazonOrderId': 'O1', 'PurchaseDate': '-1', 'OrderStatus': 'Unshipped', 'BuyerInfo': {'BuyerEmail': 'b1@example.com'},
+  'SalesChannel': 'Amazon.com', 'ShippingAddress': {'City': 'Seattle', 'CountryCode': 'US'}, 'OrderTotal': {'Amount': '30.00'},
+  'OrderItems': [{'OrderItemId': 'I1', 'SellerSKU': 'A-1', 'QuantityOrdered': 1, 'ItemPrice': {'CurrencyCode': 'USD', 'Amount': '10.00'}},
+                 {'OrderItemId': 'I2', 'SellerSKU': 'B-2', 'QuantityOrdered': 2}]},
+ {'AmazonOrderId': 'O2', 'PurchaseDate': '-2', 'OrderStatus': 'Unshipped', 'BuyerInfo': {}, 'SalesChannel': 'Amazon.com',
+  'OrderItems': [{'OrderItemId': 'I3', 'SellerSKU': 'C-3', 'QuantityOrdered': 1}]},
+ {'AmazonOrderId': 'O3', 'PurchaseDate': '-1', 'OrderStatus': 'Shipped', 'BuyerInfo': {}, 'OrderItems': [{'OrderItemId': 'I4', 'QuantityOrdered': 1}]},
+ {'AmazonOrderId': 'O4', 'PurchaseDate': '-5', 'OrderStatus': 'Unshipped', 'BuyerInfo': {}, 'OrderItems': [{'OrderItemId': 'I5', 'QuantityOrdered': 1}]}]"
+
+    Sub WriteOrders(store As String)
+        Dim json = OrdersJson
+        For Each daysAgo In {"-1", "-2", "-5"}
+            json = json.Replace("'" & daysAgo & "'", "'" & Date.UtcNow.AddDays(CInt(daysAgo)).ToString("s") & "Z'")
+        Next
+        File.WriteAllText(Path.Combine(store, "orders.json"), json)
+    End Sub
+
+    Function OrderFiles() As String()
+        Return Directory.GetFiles(AppFolder & "inbound", "ORDERS_*.txt")
+    End Function
+
+    <Fact>
+    Sub GetOrdersWritesNewOrdersOfTheChosenStatusOnce()
+        WriteOrders(CleanFolder())
+        File.WriteAllText(AppFolder & "history.txt", Now.AddDays(-8).ToShortDateString() & vbTab & "O9" & vbCrLf)
+        Using form = ShowDashboard()
+            form.TabControl1.SelectedTab = form.TabPage3
+            form.RadioButton4.Checked = True
+            form.TabControl1.SelectedTab = form.TabPage1
+            StartLicenceToday(form)
+            form.Button2.PerformClick()
+
+            Dim rows = File.ReadAllLines(OrderFiles().Single()).Select(Function(l) l.Split(CChar(vbTab))).ToArray()
+            Assert.Equal({"order-id", "O1", "O1", "O2"}, rows.Select(Function(r) r(0)))
+            Assert.All(rows, Sub(r) Assert.Equal(46, r.Length))
+            Assert.Equal({"I1", "A-1", "1", "USD", "10.00", "Seattle", "US", "Amazon.com", "30.00"}, rows(1).Where(Function(f, i) {1, 7, 9, 10, 11, 23, 26, 38, 45}.Contains(i)))
+            Assert.Equal({"ship-city", "B-2", "2", ""}, {rows(0)(23), rows(2)(7), rows(2)(9), rows(2)(11)})
+            Assert.Equal({"", "Amazon.com", "Null"}, {rows(3)(23), rows(3)(38), rows(3)(45)})
+            Dim today = Now.ToShortDateString() & vbTab
+            Assert.Equal({today & "O1", today & "O1", today & "O2"}, File.ReadAllLines(AppFolder & "history.txt"))
+
+            File.Delete(OrderFiles().Single())
+            form.Button2.PerformClick()
+            Assert.Empty(OrderFiles())
+            Assert.EndsWith("Number of New Orders Found > 0", form.txtProcessed.Text)
+            Assert.Equal(3, File.ReadAllLines(AppFolder & "history.txt").Length)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub GetOrdersLogsAFailingStoreAndRetriesUntilItAnswers()
+        Dim store = CleanFolder()
+        Directory.Delete(store)
+        Using form = ShowDashboard()
+            StartLicenceToday(form)
+            Dim storeComesBack = Threading.Tasks.Task.Delay(1000).ContinueWith(Sub()
+                                                                                   Directory.CreateDirectory(store)
+                                                                                   WriteOrders(store)
+                                                                               End Sub)
+            form.Button2.PerformClick()
+            ' The header and the item of O3, of the status checked by default, Shipped.
+            Assert.Equal(2, File.ReadAllLines(OrderFiles().Single()).Length)
+            Assert.NotEmpty(File.ReadAllLines(AppFolder & "LogMessages.txt"))
+        End Using
+    End Sub
 End Class
