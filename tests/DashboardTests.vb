@@ -132,4 +132,83 @@ Public Class DashboardTests
             Assert.NotEmpty(File.ReadAllLines(AppFolder & "LogMessages.txt"))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Writes outbound\inventory.txt, clicks Update Inventory, and returns the feeds that reached the
+    ''' store by feed type, then empties the store's feeds and the archive.
+    ''' </summary>
+    Function UpdateInventory(form As Dashboard, store As String, ParamArray lines() As String) As Dictionary(Of String, XElement)
+        File.WriteAllLines(AppFolder & "outbound/inventory.txt", lines)
+        form.Button3.PerformClick()
+        Dim feeds = Path.Combine(store, "feeds")
+        If Not Directory.Exists(feeds) Then Return New Dictionary(Of String, XElement)
+        Dim result = Directory.GetFiles(feeds).ToDictionary(Function(f) Path.GetFileNameWithoutExtension(f).Split({"_"c}, 2)(1), Function(f) XElement.Load(f))
+        Assert.False(File.Exists(AppFolder & "outbound/inventory.txt"))
+        Assert.Matches("^inventory_.+\.txt$", Path.GetFileName(Directory.GetFiles(AppFolder & "outbound/archive").Single()))
+        Directory.Delete(feeds, True)
+        Directory.Delete(AppFolder & "outbound/archive", True)
+        Directory.CreateDirectory(AppFolder & "outbound/archive")
+        Return result
+    End Function
+
+    <Fact>
+    Sub UpdateInventorySendsTheFeedsOfEachLayoutAndArchivesTheFile()
+        Dim store = CleanFolder()
+        Using form = ShowDashboard()
+            Dim feeds = UpdateInventory(form, store, "sku" & vbTab & "price" & vbTab & "quantity", "A-1" & vbTab & "12.5" & vbTab & "3", "B-2" & vbTab & "7" & vbTab & "10")
+            Dim inventory = feeds("POST_INVENTORY_AVAILABILITY_DATA")
+            Assert.Equal({"S1", "Inventory"}, {inventory.<Header>.<MerchantIdentifier>.Value, inventory.<MessageType>.Value})
+            Assert.Equal({"1", "A-1", "3", "2", "B-2", "10"}, inventory.<Message>.SelectMany(Function(m) {m.<MessageID>.Value, m...<SKU>.Value, m...<Quantity>.Value}))
+            Dim price = feeds("POST_PRODUCT_PRICING_DATA")
+            Assert.Equal("Price", price.<MessageType>.Value)
+            Assert.Equal({"A-1", "12.50", "USD", "B-2", "7.00", "USD"}, price.<Message>.SelectMany(Function(m) {m...<SKU>.Value, m...<StandardPrice>.Value, m...<StandardPrice>.@currency}))
+
+            feeds = UpdateInventory(form, store, "sku" & vbTab & "price", "A-1" & vbTab & "12.5")
+            Assert.Equal({"POST_PRODUCT_PRICING_DATA"}, feeds.Keys)
+            Assert.Equal("12.50", feeds.Values.Single()...<StandardPrice>.Value)
+
+            feeds = UpdateInventory(form, store, "sku" & vbTab & "quantity", "A-1" & vbTab & "4")
+            Assert.Equal({"POST_INVENTORY_AVAILABILITY_DATA"}, feeds.Keys)
+            Assert.Equal("4", feeds.Values.Single()...<Quantity>.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub UpdateInventoryRejectsAWrongHeaderAndSendsNothingWithoutAFile()
+        Dim store = CleanFolder()
+        Using form = ShowDashboard()
+            Dim shown = Answering(Sub() Assert.Empty(UpdateInventory(form, store, "sku" & vbTab & "stock", "A-1" & vbTab & "4")), "OK")
+            Assert.Equal({"Inventory File Not accepted, Incorrect Format."}, shown)
+            Assert.True(File.Exists(AppFolder & "outbound/inventory.txt"))
+
+            File.Delete(AppFolder & "outbound/inventory.txt")
+            Assert.Empty(Answering(AddressOf form.Button3.PerformClick, "OK"))
+            Assert.False(Directory.Exists(Path.Combine(store, "feeds")))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub TimerCountsDownAndRunsBothJobsEveryTenthTick()
+        Dim store = CleanFolder()
+        WriteOrders(store)
+        Using form = ShowDashboard()
+            File.WriteAllLines(AppFolder & "outbound/inventory.txt", {"sku" & vbTab & "quantity", "A-1" & vbTab & "4"})
+            form.RadioButton2.Checked = True
+            Assert.Equal({"Timer On", "True"}, {form.lblTimer.Text, form.Timer1.Enabled.ToString()})
+            StartLicenceToday(form)
+            Dim tick = GetType(Dashboard).GetMethod("Timer1_Tick", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For count = 9 To 1 Step -1
+                tick.Invoke(form, {form.Timer1, EventArgs.Empty})
+                Assert.Equal(count.ToString(), form.lblNextFiring.Text)
+            Next
+            Assert.Empty(OrderFiles())
+            tick.Invoke(form, {form.Timer1, EventArgs.Empty})
+            Assert.Equal("10", form.lblNextFiring.Text)
+            Assert.Single(OrderFiles())
+            Assert.True(File.Exists(Path.Combine(store, "feeds", "1_POST_INVENTORY_AVAILABILITY_DATA.xml")))
+
+            form.RadioButton1.Checked = True
+            Assert.Equal({"Timer Off", "False"}, {form.lblTimer.Text, form.Timer1.Enabled.ToString()})
+        End Using
+    End Sub
 End Class
