@@ -7,13 +7,11 @@ Public Class CodeBank
     ''' column. Rows with fewer fields leave the remaining columns empty.
     ''' </summary>
     Function TxtToArray(ByVal path As String) As String(,)
-        Dim lines() As String = IO.File.ReadAllLines(path)
-        Dim columns As Integer = lines.Max(Function(l) Split(l, vbTab).Length)
-        Dim result(lines.Length - 1, columns - 1) As String
-        For row As Integer = 0 To lines.Length - 1
-            Dim fields() As String = Split(lines(row), vbTab)
-            For col As Integer = 0 To fields.Length - 1
-                result(row, col) = fields(col)
+        Dim rows()() As String = IO.File.ReadAllLines(path).Select(Function(l) Split(l, vbTab)).ToArray()
+        Dim result(rows.Length - 1, rows.Max(Function(r) r.Length) - 1) As String
+        For row As Integer = 0 To rows.Length - 1
+            For col As Integer = 0 To rows(row).Length - 1
+                result(row, col) = rows(row)(col)
             Next
         Next
         Return result
