@@ -107,8 +107,9 @@ Public Class Dashboard
             x += 1
         End While
         FileClose(historyFileID)
-        ' lineCount - 1 leaves out the header. It counts item rows, not orders.
-        txtProcessed.Text = "Order import complete > " & Now().ToString & " Number of New Orders Found > " & lineCount - 1
+        ' lineCount - 1 leaves out the header, and a run with no orders counts 0. It counts item
+        ' rows, not orders.
+        txtProcessed.Text = "Order import complete > " & Now().ToString & " Number of New Orders Found > " & Math.Max(lineCount - 1, 0)
     End Sub
 
     Function WriteThisOne(ByVal myLineToWrite As String) As Boolean
@@ -208,7 +209,8 @@ breaker:
 
         mnt = "10"
         str = GetSettings.GetMarketplaces
-        cmMarketplaceID.Items.AddRange(str)
+        ' Dashboard_Load runs again after Save Credentials, and the list is only filled once.
+        If cmMarketplaceID.Items.Count = 0 Then cmMarketplaceID.Items.AddRange(str)
         cmMarketplaceID.SelectedItem = txtMarketplaceID.Text
         Me.cmMarketplaceID.Text = cmMarketplaceID.SelectedItem
         lblNextFiring.Text = tmrMinutes.ToString
@@ -295,12 +297,11 @@ breaker:
                     a = LineInput(historyFileID)
                     If a <> "" Then
                         ' The date is parsed with the current culture, matching the
-                        ' ToShortDateString used when it was written. A line that fails to parse
-                        ' ends the load for every line after it.
-                        loadDate = Date.Parse(Split(a, vbTab)(0))
+                        ' ToShortDateString used when it was written. A line whose date fails to
+                        ' parse is kept, so its order is not downloaded again.
                         ' Keeps lines less than 7 days old. Orders are fetched from the last 3
                         ' days only, so any order that can come back is still in history.
-                        If DateDiff(DateInterval.Day, loadDate, oldestDate) < 7 Then
+                        If Not Date.TryParse(Split(a, vbTab)(0), loadDate) OrElse DateDiff(DateInterval.Day, loadDate, oldestDate) < 7 Then
                             lstHistory.Items.Add(a)
                         End If
                     End If
@@ -325,8 +326,9 @@ breaker:
         End If
 
         ' Any exception in the fetch is logged and followed by a 3 second wait. The whole block
-        ' then restarts: both lists are cleared and history is reloaded. There is no retry limit,
-        ' so the loop only ends once a complete pass succeeds.
+        ' then restarts: both lists are cleared and history is reloaded. After the third failed
+        ' pass the run ends without saving, so the form and the timer carry on.
+        Dim failedPasses As Integer = 0
         While True
             Try
                 If debugg = True Then MsgBox("lstAddToHistory")
@@ -671,6 +673,11 @@ breaker:
                 ' Errors are appended to LogMessages.txt in the application folder, each with a
                 ' timestamp.
                 logMessage(ex.Message)
+                failedPasses += 1
+                If failedPasses >= 3 Then
+                    txtProcessed.Text = "Error Retrieving Orders, gave up after 3 tries. See LogMessages.txt."
+                    Exit Sub
+                End If
                 txtProcessed.Text = "Error Retrieving Orders, Amazon Timed Out.  Waiting 3000ms and Retry."
                 Threading.Thread.Sleep(3000)
                 Continue While
@@ -715,6 +722,7 @@ breaker:
                             case_id = 1
                         Case Else
                             MsgBox("Inventory File Not accepted, Incorrect Format.")
+                            FileClose(inventoryFileID)
                             Exit Sub
                     End Select
                     FileClose(inventoryFileID)
@@ -725,6 +733,7 @@ breaker:
                 End If
             Catch ex As Exception
                 MsgBox("Inventory File Rejected, Incorrect Format.")
+                FileClose(inventoryFileID)
                 Exit Sub
             End Try
             Dim openFileDialog1 As New OpenFileDialog()

@@ -109,27 +109,37 @@ Public Class DashboardTests
             Assert.Equal({today & "O1", today & "O1", today & "O2"}, File.ReadAllLines(AppFolder & "history.txt"))
 
             File.Delete(OrderFiles().Single())
-            form.Button2.PerformClick()
+            ' A line whose date does not parse, as after a change of the regional format, keeps its
+            ' place, and so do the lines after it.
+            File.WriteAllLines(AppFolder & "history.txt", {"31.12.2026" & vbTab & "O9"}.Concat(File.ReadAllLines(AppFolder & "history.txt")))
+            Assert.Empty(Answering(AddressOf form.Button2.PerformClick, "OK"))
             Assert.Empty(OrderFiles())
             Assert.EndsWith("Number of New Orders Found > 0", form.txtProcessed.Text)
-            Assert.Equal(3, File.ReadAllLines(AppFolder & "history.txt").Length)
+            Assert.Equal(4, File.ReadAllLines(AppFolder & "history.txt").Length)
         End Using
     End Sub
 
     <Fact>
-    Sub GetOrdersLogsAFailingStoreAndRetriesUntilItAnswers()
+    Sub GetOrdersLogsAFailingStoreGivesUpAfterThreeTriesAndRetriesUntilItAnswers()
         Dim store = CleanFolder()
         Directory.Delete(store)
         Using form = ShowDashboard()
             StartLicenceToday(form)
-            Dim storeComesBack = Threading.Tasks.Task.Delay(1000).ContinueWith(Sub()
+            ' The store comes back after the first run gave up (three tries, 3 s apart), before the
+            ' second run tries again.
+            Dim storeComesBack = Threading.Tasks.Task.Delay(8000).ContinueWith(Sub()
                                                                                    Directory.CreateDirectory(store)
                                                                                    WriteOrders(store)
                                                                                End Sub)
             form.Button2.PerformClick()
+            Assert.Empty(OrderFiles())
+            Assert.StartsWith("Error Retrieving Orders, gave up", form.txtProcessed.Text)
+            Assert.Equal(3, File.ReadAllLines(AppFolder & "LogMessages.txt").Length)
+
+            form.Button2.PerformClick()
             ' The header and the item of O3, of the status checked by default, Shipped.
             Assert.Equal(2, File.ReadAllLines(OrderFiles().Single()).Length)
-            Assert.NotEmpty(File.ReadAllLines(AppFolder & "LogMessages.txt"))
+            Assert.Equal(4, File.ReadAllLines(AppFolder & "LogMessages.txt").Length)
         End Using
     End Sub
 
@@ -174,14 +184,18 @@ Public Class DashboardTests
     End Sub
 
     <Fact>
-    Sub UpdateInventoryRejectsAWrongHeaderAndSendsNothingWithoutAFile()
+    Sub UpdateInventoryRejectsAWrongHeaderOrEmptyFileThenReadsTheCorrectedFileAndSendsNothingWithoutAFile()
         Dim store = CleanFolder()
         Using form = ShowDashboard()
-            Dim shown = Answering(Sub() Assert.Empty(UpdateInventory(form, store, "sku" & vbTab & "stock", "A-1" & vbTab & "4")), "OK")
-            Assert.Equal({"Inventory File Not accepted, Incorrect Format."}, shown)
+            Dim shown = Answering(Sub()
+                                      Assert.Empty(UpdateInventory(form, store, "sku" & vbTab & "stock", "A-1" & vbTab & "4"))
+                                      Assert.Empty(UpdateInventory(form, store))
+                                  End Sub, "OK")
+            Assert.Equal({"Inventory File Not accepted, Incorrect Format.", "Inventory File Rejected, Incorrect Format."}, shown)
             Assert.True(File.Exists(AppFolder & "outbound/inventory.txt"))
+            ' The rejected files were closed, so the corrected one is read and sent.
+            Assert.Empty(Answering(Sub() Assert.Single(UpdateInventory(form, store, "sku" & vbTab & "quantity", "A-1" & vbTab & "4")), "OK"))
 
-            File.Delete(AppFolder & "outbound/inventory.txt")
             Assert.Empty(Answering(AddressOf form.Button3.PerformClick, "OK"))
             Assert.False(Directory.Exists(Path.Combine(store, "feeds")))
         End Using
