@@ -1,12 +1,9 @@
 Imports System.IO
-Imports Microsoft.VisualBasic.FileIO
 Imports System.Xml
 
 Imports FikaAmazonAPI
 Imports FikaAmazonAPI.ConstructFeed
 Imports FikaAmazonAPI.ConstructFeed.Messages
-Imports System.Net.Http.Headers
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 
 ''' <summary>
 ''' Main form. It downloads orders into inbound\ORDERS_*.txt and uploads prices and stock from
@@ -55,7 +52,6 @@ Public Class Dashboard
         datestr = Replace(datestr, "\", "_")
         outFileName = Replace(outFileName, "|", datestr)
         Dim lineCount As Integer = 0
-        Dim c As String = Now.ToShortDateString
 
         ' A list holding only the header row has no orders, so no file is created.
         If lstAmazonOrders.Items.Count > 1 Then
@@ -75,7 +71,7 @@ Public Class Dashboard
         ' The header row is always counted, so a count of 1 means every order was already in
         ' history. The file would hold only the header, so it is deleted.
         If lineCount = 1 Then Kill(outFileName)
-        ' 2) Write the History list
+        ' Write the History list
         Dim historyFileID As Integer = FreeFile()
         ' history.txt is rewritten on every run from lstHistory plus this run's new IDs.
         ' LoadHistoricalData has already cut lstHistory to the last 7 days, so this rewrite is
@@ -137,10 +133,6 @@ Public Class Dashboard
 breaker:
         Return result
     End Function
-
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
-
-    End Sub
 
     Private Sub Dashboard_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim str() As String
@@ -236,8 +228,6 @@ breaker:
             xmlDoc.XmlResolver = Nothing
             xmlDoc.Load(filePath) ' Load the XML file
             xmlRoot = xmlDoc.DocumentElement ' Get the root element
-
-            Dim xmlRootNname As String = xmlRoot.Name
 
             ' Only a root named Data is accepted. Unknown child elements are ignored.
             If xmlRoot.Name = "Data" Then
@@ -405,7 +395,6 @@ breaker:
                 lstOrderIDs.Items.Clear()
                 lstAmazonOrders.Items.Clear()
                 Dim templine1 As String = ""
-                Dim tlt() As String
                 ' There are 46 column names, in the same order as the index constants order_id (0)
                 ' to is_prime (45). A change here needs the same change there.
                 templine1 = "order-id" + vbTab +
@@ -454,9 +443,7 @@ breaker:
 "purchase-order-number" + vbTab +
 "price-designation" + vbTab +
 "is-prime"
-                tlt = Split(templine1, vbTab)
                 lstAmazonOrders.Items.Add(templine1)
-                Dim lineCount As Integer = 0
                 Dim i As Integer = 0
                 While i <= orders.Count - 1
                     ' Create a blank record to hold all this information
@@ -736,14 +723,10 @@ breaker:
                 FileClose(inventoryFileID)
                 Exit Sub
             End Try
-            Dim openFileDialog1 As New OpenFileDialog()
-
             Dim util As New CodeBank()
             Dim feedTest As New FeedSamples(amazonConn)
-            openFileDialog1.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
-            Dim selectedFilePath As String = invenFN
 
-            Dim fileContent As String(,) = util.TxtToArray(selectedFilePath)
+            Dim fileContent As String(,) = util.TxtToArray(invenFN)
             Dim inventoryItems As New List(Of InventoryMessage)
             Dim priceItems As New List(Of PriceMessage)
 

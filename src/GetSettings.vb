@@ -1,8 +1,4 @@
-Imports FikaAmazonAPI.Utils
-Imports Newtonsoft.Json.Linq
 Imports System.IO
-Imports System.Windows
-Imports FikaAmazonAPI.Utils.Util
 
 Public Class GetSettings
     Public Shared ReadOnly Property LWA_Access As String
