@@ -37,7 +37,7 @@ Public Class Dashboard
     ''' PartiallyShipped, 6 Canceled, 7 InvoiceUnconfirmed. The radio handlers, Dashboard_Load and
     ''' Button2_Click_1 all use this numbering, and OrderType.txt stores it.
     ''' </summary>
-    Private OrderSTatusToRequest As Integer = 1
+    Private OrderStatusToRequest As Integer = 1
 
     Sub saveTheResults()
         Dim aa As Integer = 0, s1 As String = ""
@@ -144,7 +144,7 @@ breaker:
             ' text removed first. Val gives 0 for text that is not a number, and in that case no
             ' status button gets checked.
             Dim s7 = LineInput(F).Replace("ï»¿", "")
-            OrderSTatusToRequest = Val(s7)
+            OrderStatusToRequest = Val(s7)
             FileClose(F)
         End If
 
@@ -152,9 +152,9 @@ breaker:
             debugg = True
         End If
 
-        ' Checking a button raises its CheckedChanged handler, which sets OrderSTatusToRequest to
+        ' Checking a button raises its CheckedChanged handler, which sets OrderStatusToRequest to
         ' the same number.
-        Select Case OrderSTatusToRequest
+        Select Case OrderStatusToRequest
             Case 1
                 RadioButton3.Checked = True
             Case 2
@@ -311,7 +311,7 @@ breaker:
             Dim F As Integer = FreeFile()
             FileOpen(F, mypath & "OrderType.txt", OpenMode.Input)
             Dim s7 = LineInput(F).Replace("ï»¿", "")
-            OrderSTatusToRequest = Val(s7)
+            OrderStatusToRequest = Val(s7)
             FileClose(F)
         End If
 
@@ -360,36 +360,36 @@ breaker:
                 If debugg = True Then MsgBox("serachOrderList")
 
                 ' Example to fetch the orders within 3 days
-                Dim serachOrderList As New FikaAmazonAPI.Parameter.Order.ParameterOrderList
+                Dim searchOrderList As New FikaAmazonAPI.Parameter.Order.ParameterOrderList
                 If debugg = True Then MsgBox("serachOrderList created")
 
                 ' Three days stays inside the 7 day history window, so orders seen on an earlier
                 ' run are recognised as duplicates.
-                serachOrderList.CreatedAfter = DateTime.UtcNow.AddDays(-3)
+                searchOrderList.CreatedAfter = DateTime.UtcNow.AddDays(-3)
                 If debugg = True Then MsgBox("create after finished")
 
-                serachOrderList.OrderStatuses = New List(Of Utils.Constants.OrderStatuses)
+                searchOrderList.OrderStatuses = New List(Of Utils.Constants.OrderStatuses)
                 If debugg = True Then MsgBox("order statuses list created")
 
-                Select Case OrderSTatusToRequest
+                Select Case OrderStatusToRequest
                     Case 1
-                        serachOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Shipped)
+                        searchOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Shipped)
                     Case 2
-                        serachOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Unshipped)
+                        searchOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Unshipped)
                     Case 3
-                        serachOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Pending)
+                        searchOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Pending)
                     Case 4
-                        serachOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.PendingAvailability)
+                        searchOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.PendingAvailability)
                     Case 5
-                        serachOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.PartiallyShipped)
+                        searchOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.PartiallyShipped)
                     Case 6
-                        serachOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Canceled)
+                        searchOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.Canceled)
                     Case 7
-                        serachOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.InvoiceUnconfirmed)
+                        searchOrderList.OrderStatuses.Add(Utils.Constants.OrderStatuses.InvoiceUnconfirmed)
                 End Select
                 If debugg = True Then MsgBox("orders using connectin next")
 
-                Dim orders As AmazonSpApiSDK.Models.Orders.OrderList = amazonConn.Orders.GetOrders(serachOrderList)
+                Dim orders As AmazonSpApiSDK.Models.Orders.OrderList = amazonConn.Orders.GetOrders(searchOrderList)
                 If debugg = True Then MsgBox("Show Orders Count")
                 txtProcessed.Text = "Orders to check or import > " & orders.Count.ToString
                 lstOrderIDs.Items.Clear()
@@ -724,7 +724,7 @@ breaker:
                 Exit Sub
             End Try
             Dim util As New CodeBank()
-            Dim feedTest As New FeedSamples(amazonConn)
+            Dim feeds As New FeedSamples(amazonConn)
 
             Dim fileContent As String(,) = util.TxtToArray(invenFN)
             Dim inventoryItems As New List(Of InventoryMessage)
@@ -752,8 +752,8 @@ breaker:
                 End If
             Next
 
-            If case_id = 3 Or case_id = 1 Then feedTest.SubmitFeedBulkInventory(inventoryItems)
-            If case_id = 3 Or case_id = 2 Then feedTest.SubmitFeedBulkPRICING(priceItems)
+            If case_id = 3 Or case_id = 1 Then feeds.SubmitFeedBulkInventory(inventoryItems)
+            If case_id = 3 Or case_id = 2 Then feeds.SubmitFeedBulkPRICING(priceItems)
 
 
             ' Now() as text, with ":", "/" and " " replaced by "_", e.g. "2:07:09 PM" becomes
@@ -766,11 +766,11 @@ breaker:
             ' The file is renamed to inventory_<time>.txt and moved into outbound\archive only
             ' after the feeds were submitted. An exception before this point leaves inventory.txt
             ' in place for the next run.
-            Dim array As String = Replace(invenFN, LCase("inventory"), LCase("inventory_" & datestr))
-            FileCopy(invenFN, array)
+            Dim datedFileName As String = Replace(invenFN, LCase("inventory"), LCase("inventory_" & datestr))
+            FileCopy(invenFN, datedFileName)
             Kill(invenFN)
-            Dim invenFNF As String = Replace(array, "outbound", "outbound\archive")
-            File.Move(array, invenFNF)
+            Dim archivedFileName As String = Replace(datedFileName, "outbound", "outbound\archive")
+            File.Move(datedFileName, archivedFileName)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -821,23 +821,23 @@ breaker:
         Select Case result
             Case MsgBoxResult.Yes
                 Dim myFile As String = mypath + "data.xml"
-                Dim t9 As String = FreeFile()
-                FileOpen(t9, myFile, OpenMode.Output)
-                Print(t9, "<?xml version=""1.0"" encoding=""utf-8""?>" + vbCrLf)
-                Print(t9, "<Data>" + vbCrLf)
-                Print(t9, "  <LWA_Access>" + TxtLWA_Access.Text + "</LWA_Access>" + vbCrLf)
-                Print(t9, "  <LWA_Secret>" + Txt_LWA_Secret.Text + "</LWA_Secret>" + vbCrLf)
-                Print(t9, "  <AWS_Access>" + TxtAWS_Access.Text + "</AWS_Access>" + vbCrLf)
-                Print(t9, "  <AWS_Secret>" + TxtAWS_Secret.Text + "</AWS_Secret>" + vbCrLf)
-                Print(t9, "  <RoleARN>" + TxtRoleARN.Text + "</RoleARN>" + vbCrLf)
-                Print(t9, "  <AppID>" + TxtAppID.Text + "</AppID>" + vbCrLf)
-                Print(t9, "  <RegionID>" + TxtRegionID.Text + "</RegionID>" + vbCrLf)
-                Print(t9, "  <RefreshToken>" + RefreshToken.Text + "</RefreshToken>" + vbCrLf)
-                Print(t9, "  <SellerID>" + TxtSellerID.Text + "</SellerID>" + vbCrLf)
+                Dim dataFileID As Integer = FreeFile()
+                FileOpen(dataFileID, myFile, OpenMode.Output)
+                Print(dataFileID, "<?xml version=""1.0"" encoding=""utf-8""?>" + vbCrLf)
+                Print(dataFileID, "<Data>" + vbCrLf)
+                Print(dataFileID, "  <LWA_Access>" + TxtLWA_Access.Text + "</LWA_Access>" + vbCrLf)
+                Print(dataFileID, "  <LWA_Secret>" + Txt_LWA_Secret.Text + "</LWA_Secret>" + vbCrLf)
+                Print(dataFileID, "  <AWS_Access>" + TxtAWS_Access.Text + "</AWS_Access>" + vbCrLf)
+                Print(dataFileID, "  <AWS_Secret>" + TxtAWS_Secret.Text + "</AWS_Secret>" + vbCrLf)
+                Print(dataFileID, "  <RoleARN>" + TxtRoleARN.Text + "</RoleARN>" + vbCrLf)
+                Print(dataFileID, "  <AppID>" + TxtAppID.Text + "</AppID>" + vbCrLf)
+                Print(dataFileID, "  <RegionID>" + TxtRegionID.Text + "</RegionID>" + vbCrLf)
+                Print(dataFileID, "  <RefreshToken>" + RefreshToken.Text + "</RefreshToken>" + vbCrLf)
+                Print(dataFileID, "  <SellerID>" + TxtSellerID.Text + "</SellerID>" + vbCrLf)
                 ' Stores cmMarketplaceID.Text, the marketplace name shown, not txtMarketplaceID.
-                Print(t9, "  <MarketplaceID>" + cmMarketplaceID.Text + "</MarketplaceID>" + vbCrLf)
-                Print(t9, "</Data>" + vbCrLf)
-                FileClose(t9)
+                Print(dataFileID, "  <MarketplaceID>" + cmMarketplaceID.Text + "</MarketplaceID>" + vbCrLf)
+                Print(dataFileID, "</Data>" + vbCrLf)
+                FileClose(dataFileID)
                 MessageBox.Show("Saved")
 
 
@@ -851,32 +851,32 @@ breaker:
     End Sub
 
     Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton5.CheckedChanged
-        OrderSTatusToRequest = 3
+        OrderStatusToRequest = 3
     End Sub
 
 
     Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged
-        OrderSTatusToRequest = 1
+        OrderStatusToRequest = 1
     End Sub
 
     Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
-        OrderSTatusToRequest = 2
+        OrderStatusToRequest = 2
     End Sub
 
     Private Sub RadioButton6_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton6.CheckedChanged
-        OrderSTatusToRequest = 4
+        OrderStatusToRequest = 4
     End Sub
 
     Private Sub RadioButton7_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton7.CheckedChanged
-        OrderSTatusToRequest = 5
+        OrderStatusToRequest = 5
     End Sub
 
     Private Sub RadioButton8_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton8.CheckedChanged
-        OrderSTatusToRequest = 6
+        OrderStatusToRequest = 6
     End Sub
 
     Private Sub RadioButton9_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton9.CheckedChanged
-        OrderSTatusToRequest = 7
+        OrderStatusToRequest = 7
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
@@ -884,7 +884,7 @@ breaker:
         Dim fn As String = mypath & "OrderType.txt"
         FileOpen(F, fn, OpenMode.Output)
         ' Stores the number that Dashboard_Load and Button2_Click_1 read back with Val.
-        Print(F, OrderSTatusToRequest)
+        Print(F, OrderStatusToRequest)
         FileClose(F)
     End Sub
 
