@@ -40,8 +40,8 @@ Public Class Dashboard
     Private OrderStatusToRequest As Integer = 1
 
     Sub saveTheResults()
-        Dim aa As Integer = 0, s1 As String = ""
-        Dim yy As Integer = FreeFile()
+        Dim row As Integer = 0, s1 As String = ""
+        Dim ordersFileID As Integer = FreeFile()
         ' The "|" placeholder is replaced by the current time text. Paths are joined by plain
         ' concatenation, which relies on mypath ending with a separator.
         Dim outFileName As String = mypath + "inbound\ORDERS_|.txt"
@@ -55,18 +55,18 @@ Public Class Dashboard
 
         ' A list holding only the header row has no orders, so no file is created.
         If lstAmazonOrders.Items.Count > 1 Then
-            FileOpen(yy, outFileName, OpenMode.Output)
-            aa = 0
-            While aa <= lstAmazonOrders.Items.Count - 1
-                lstAmazonOrders.SelectedIndex = aa
+            FileOpen(ordersFileID, outFileName, OpenMode.Output)
+            row = 0
+            While row <= lstAmazonOrders.Items.Count - 1
+                lstAmazonOrders.SelectedIndex = row
                 s1 = lstAmazonOrders.SelectedItem
                 If WriteThisOne(s1) = True Then
-                    Print(yy, s1 + vbCrLf)
+                    Print(ordersFileID, s1 + vbCrLf)
                     lineCount += 1
                 End If
-                aa += 1
+                row += 1
             End While
-            FileClose(yy)
+            FileClose(ordersFileID)
         End If
         ' The header row is always counted, so a count of 1 means every order was already in
         ' history. The file would hold only the header, so it is deleted.
@@ -143,8 +143,8 @@ breaker:
             ' The first line holds the status number 1 to 7, with a UTF-8 byte-order mark read as
             ' text removed first. Val gives 0 for text that is not a number, and in that case no
             ' status button gets checked.
-            Dim s7 = LineInput(F).Replace("ï»¿", "")
-            OrderStatusToRequest = Val(s7)
+            Dim statusLine = LineInput(F).Replace("ï»¿", "")
+            OrderStatusToRequest = Val(statusLine)
             FileClose(F)
         End If
 
@@ -310,8 +310,8 @@ breaker:
             ' Save Settings.
             Dim F As Integer = FreeFile()
             FileOpen(F, mypath & "OrderType.txt", OpenMode.Input)
-            Dim s7 = LineInput(F).Replace("ï»¿", "")
-            OrderStatusToRequest = Val(s7)
+            Dim statusLine = LineInput(F).Replace("ï»¿", "")
+            OrderStatusToRequest = Val(statusLine)
             FileClose(F)
         End If
 
@@ -394,10 +394,10 @@ breaker:
                 txtProcessed.Text = "Orders to check or import > " & orders.Count.ToString
                 lstOrderIDs.Items.Clear()
                 lstAmazonOrders.Items.Clear()
-                Dim templine1 As String = ""
+                Dim headerLine As String = ""
                 ' There are 46 column names, in the same order as the index constants order_id (0)
                 ' to is_prime (45). A change here needs the same change there.
-                templine1 = "order-id" + vbTab +
+                headerLine = "order-id" + vbTab +
 "order-item-id" + vbTab +
 "purchase-date" + vbTab +
 "payments-date" + vbTab +
@@ -443,14 +443,14 @@ breaker:
 "purchase-order-number" + vbTab +
 "price-designation" + vbTab +
 "is-prime"
-                lstAmazonOrders.Items.Add(templine1)
+                lstAmazonOrders.Items.Add(headerLine)
                 Dim i As Integer = 0
                 While i <= orders.Count - 1
                     ' Create a blank record to hold all this information
                     Dim line_i = 0
                     ' Indices run from 0 to 46, and index 46 is never filled, so each summary row
                     ' ends with a tab and an empty field. These rows are split again below and
-                    ' read through ta(x) with the same index constants. Order-level fields must
+                    ' read through orderFields(x) with the same index constants. Order-level fields must
                     ' therefore keep their positions.
                     Dim lline_i(46) As String
                     While line_i <= 45
@@ -519,71 +519,71 @@ breaker:
                     Catch ex As Exception
                         lline_i(is_prime) = "Null"
                     End Try
-                    Dim cline As String = ""
+                    Dim orderLine As String = ""
                     Dim ii As Integer = 0
                     While ii <= 45
-                        cline = cline & lline_i(ii) & vbTab
+                        orderLine = orderLine & lline_i(ii) & vbTab
                         ii += 1
                     End While
-                    cline = cline & lline_i(46)
-                    lstOrderIDs.Items.Add(cline)
+                    orderLine = orderLine & lline_i(46)
+                    lstOrderIDs.Items.Add(orderLine)
                     i += 1
                 End While
 
-                Dim outList As Integer = 0
-                Dim htu As Integer = 0
+                Dim orderIndex As Integer = 0
+                Dim itemIndex As Integer = 0
                 Dim s1 As String
-                While outList <= lstOrderIDs.Items.Count - 1
-                    lstOrderIDs.SelectedIndex = outList
+                While orderIndex <= lstOrderIDs.Items.Count - 1
+                    lstOrderIDs.SelectedIndex = orderIndex
                     s1 = lstOrderIDs.SelectedItem
-                    Dim ta() As String = Split(s1, vbTab)
+                    Dim orderFields() As String = Split(s1, vbTab)
 
                     ' Get order items
-                    Dim orderItems As AmazonSpApiSDK.Models.Orders.OrderItemList = amazonConn.Orders.GetOrderItems(ta(0))
-                    htu = 0
-                    While htu <= orderItems.Count - 1
+                    Dim orderItems As AmazonSpApiSDK.Models.Orders.OrderItemList = amazonConn.Orders.GetOrderItems(orderFields(0))
+                    itemIndex = 0
+                    While itemIndex <= orderItems.Count - 1
                         Dim line_i = 0
                         Dim lline_i(46) As String
                         While line_i <= 45
                             lline_i(line_i) = ""
                             line_i += 1
                         End While
-                        lline_i(order_id) = ta(order_id)
-                        lline_i(order_item_id) = orderItems(htu).OrderItemId
-                        lline_i(purchase_date) = ta(purchase_date)
+                        lline_i(order_id) = orderFields(order_id)
+                        lline_i(order_item_id) = orderItems(itemIndex).OrderItemId
+                        lline_i(purchase_date) = orderFields(purchase_date)
                         lline_i(payments_date) = ""
-                        lline_i(buyer_email) = ta(buyer_email)
+                        lline_i(buyer_email) = orderFields(buyer_email)
                         lline_i(buyer_name) = ""
                         lline_i(buyer_phone_number) = ""
-                        lline_i(sku) = orderItems(htu).SellerSKU
-                        lline_i(product_name) = orderItems(htu).Title
+                        lline_i(sku) = orderItems(itemIndex).SellerSKU
+                        lline_i(product_name) = orderItems(itemIndex).Title
                         lline_i(shipping_price) = ""
                         lline_i(shipping_tax) = ""
-                        lline_i(quantity_purchased) = orderItems(htu).QuantityOrdered.Value
+                        lline_i(quantity_purchased) = orderItems(itemIndex).QuantityOrdered.Value
                         Try
-                            lline_i(currency) = orderItems(htu).ItemPrice.CurrencyCode
+                            lline_i(currency) = orderItems(itemIndex).ItemPrice.CurrencyCode
                         Catch ex As Exception
                         End Try
 
                         Try
-                            lline_i(item_price) = orderItems(htu).ItemPrice.Amount
-                        Catch ex As Exception
-                        End Try
-
-
-                        Try
-                            lline_i(item_tax) = orderItems(htu).ItemTax.Amount
+                            lline_i(item_price) = orderItems(itemIndex).ItemPrice.Amount
                         Catch ex As Exception
                         End Try
 
 
                         Try
-                            lline_i(shipping_price) = orderItems(htu).ShippingPrice.Amount
+                            lline_i(item_tax) = orderItems(itemIndex).ItemTax.Amount
+                        Catch ex As Exception
+                        End Try
+
+
+                        Try
+                            lline_i(shipping_price) = orderItems(itemIndex).ShippingPrice.Amount
                         Catch ex As Exception
                         End Try
 
                         Try
-                            lline_i(shipping_tax) = orderItems(htu).ShippingTax.Amount
+                            lline_i(shipping_tax) = orderItems(itemIndex).ShippingTax.Amount
 
                         Catch ex As Exception
                         End Try
@@ -597,22 +597,22 @@ breaker:
                         lline_i(gift_wrap_price) = ""
                         lline_i(gift_wrap_tax) = ""
 
-                        lline_i(ship_service_level) = ta(ship_service_level)
+                        lline_i(ship_service_level) = orderFields(ship_service_level)
 
                         lline_i(ship_service_name) = ""
                         lline_i(recipient_name) = ""
                         lline_i(ship_address_1) = ""
                         lline_i(ship_address_2) = ""
                         lline_i(ship_address_3) = ""
-                        lline_i(ship_city) = ta(ship_city)
-                        lline_i(ship_state) = ta(ship_state)
-                        lline_i(ship_postal_code) = ta(ship_postal_code)
-                        lline_i(ship_country) = ta(ship_country)
+                        lline_i(ship_city) = orderFields(ship_city)
+                        lline_i(ship_state) = orderFields(ship_state)
+                        lline_i(ship_postal_code) = orderFields(ship_postal_code)
+                        lline_i(ship_country) = orderFields(ship_country)
                         lline_i(ship_phone_number) = ""
                         lline_i(gift_wrap_type) = ""
                         lline_i(gift_message_text) = ""
                         Try
-                            lline_i(item_promotion_discount) = orderItems(htu).PromotionDiscount.Amount
+                            lline_i(item_promotion_discount) = orderItems(itemIndex).PromotionDiscount.Amount
                         Catch ex As Exception
                         End Try
                         lline_i(item_promotion_id) = ""
@@ -622,37 +622,37 @@ breaker:
                         lline_i(delivery_end_date) = ""
                         lline_i(delivery_time_zone) = ""
                         lline_i(delivery_Instructions) = ""
-                        lline_i(sales_channel) = ta(sales_channel)
-                        lline_i(order_channel) = ta(order_channel)
+                        lline_i(sales_channel) = orderFields(sales_channel)
+                        lline_i(order_channel) = orderFields(order_channel)
                         lline_i(order_channel_instance) = ""
                         lline_i(external_order_id) = ""
                         lline_i(is_business_order) = ""
                         lline_i(purchase_order_number) = ""
                         lline_i(price_designation) = ""
-                        lline_i(is_prime) = ta(is_prime)
+                        lline_i(is_prime) = orderFields(is_prime)
 
-                        Dim tempyline As String = ""
+                        Dim itemLine As String = ""
                         Dim ii As Integer = 0
                         ' Item rows hold indices 0 to 45 only, the same 46 columns as the header.
                         While ii <= 44
-                            tempyline = tempyline & lline_i(ii) & vbTab
+                            itemLine = itemLine & lline_i(ii) & vbTab
                             ii += 1
                         End While
 
-                        tempyline = tempyline & lline_i(45)
+                        itemLine = itemLine & lline_i(45)
 
-                        lstAmazonOrders.Items.Add(tempyline)
+                        lstAmazonOrders.Items.Add(itemLine)
                         ' The loop runs on the UI thread, so the form is repainted by hand to show
                         ' progress.
                         Me.Refresh()
 
-                        htu += 1
+                        itemIndex += 1
                     End While
 
                     ' Spaces the per-order item requests 250 ms apart; for example, 40 orders add
                     ' 10 seconds.
                     Threading.Thread.Sleep(250)
-                    outList += 1
+                    orderIndex += 1
                 End While
 
 
