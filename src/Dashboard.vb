@@ -449,8 +449,8 @@ breaker:
                     Dim line_i = 0
                     ' Indices run from 0 to 46, and index 46 is never filled, so each summary row
                     ' ends with a tab and an empty field. These rows are split again below and
-                    ' read through orderFields(x) with the same index constants. Order-level fields must
-                    ' therefore keep their positions.
+                    ' read through orderFields(x) with the same index constants. Order-level fields
+                    ' must therefore keep their positions.
                     Dim lline_i(46) As String
                     While line_i <= 45
                         lline_i(line_i) = ""
